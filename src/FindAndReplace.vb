@@ -1,0 +1,102 @@
+Imports System.ComponentModel
+Imports System.Windows.Forms
+
+Public Class FindAndReplace
+    ''' <summary>
+    ''' Must be set before any button is clicked; every search reads and edits F1.TxtMain.
+    ''' </summary>
+    Public F1 As FrmMain
+
+    Private FindLocation As Integer
+    Public Shared Sub Main()
+        Application.EnableVisualStyles()
+        Application.Run(New FindAndReplace)
+    End Sub 'Main()
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+    End Sub
+
+    Private Sub findAndReplaceAll(ByVal find As String, ByVal replaceWith As String)
+        Dim lengthDiff As Integer
+        Dim searchStart As Integer = 0
+        ' After SelectedText is assigned, SelectionStart sits after the inserted text, so the next
+        ' search starts past the replacement. RichTextBoxFinds.None ignores case.
+        While F1.TxtMain.Find(find, searchStart, RichTextBoxFinds.None) <> -1
+            F1.TxtMain.SelectedText = replaceWith
+            searchStart = F1.TxtMain.SelectionStart
+            lengthDiff = lengthDiff + replaceWith.Length
+        End While
+    End Sub
+    Private Sub findAndReplace(ByVal find As String, ByVal replaceWith As String)
+        ' Find selects the match, and assigning SelectedText overwrites that selection.
+        If F1.TxtMain.Find(find) <> -1 Then
+            If ChkCaseSensitive.Checked Then
+                F1.TxtMain.Find(find, RichTextBoxFinds.MatchCase)
+                F1.TxtMain.SelectedText = replaceWith
+            Else
+                F1.TxtMain.Find(find)
+                F1.TxtMain.SelectedText = replaceWith
+            End If
+        End If
+    End Sub
+    Private Sub Find(ByVal find As String)
+        If (F1.TxtMain.Find(find) = -1) Then
+            MessageBox.Show("Search text could not be found", "Cant Find...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            If ChkCaseSensitive.Checked Then
+                ' Stores the match index plus one, so Find Next resumes one character later. A
+                ' match at 10 gives 11; no further match gives -1 + 1 = 0, restarting from the
+                ' beginning.
+                FindLocation = F1.TxtMain.Find(find, FindLocation, RichTextBoxFinds.MatchCase) + 1
+                TextBox3.Text = FindLocation
+            Else
+                FindLocation = F1.TxtMain.Find(find, FindLocation, RichTextBoxFinds.None) + 1
+                TextBox3.Text = FindLocation
+            End If
+        End If
+    End Sub
+
+    Private Sub BtnReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReplaceAll.Click
+        If (TextBox1.Text <> "") Then
+            findAndReplaceAll(TextBox1.Text, TextBox2.Text)
+        Else
+            MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
+        End If
+    End Sub
+
+    Private Sub BtnReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReplace.Click
+        If TextBox1.Text <> "" Then
+            findAndReplace(TextBox1.Text, TextBox2.Text)
+        Else
+            MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
+        End If
+    End Sub
+
+    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click
+        Me.Visible = False
+    End Sub
+
+    Private Sub BtnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFind.Click
+        BtnFind.Text = "Find Next"
+        If (TextBox1.Text <> "") Then
+            Find(TextBox1.Text)
+        Else
+            MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Cancelling the close and hiding instead keeps this instance, so FindLocation and the typed
+    ''' text survive until the dialog is reopened.
+    ''' </summary>
+    Private Sub FindAndReplace_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        e.Cancel = True
+        Me.Visible = False
+    End Sub
+End Class
