@@ -171,7 +171,7 @@ Public Class XMLConfig
     '''    The value.
     ''' </value>
     ''' -----------------------------------------------------------------------------
-    Default Public Property Value(ByVal Key As String) As String
+    Default Public Property Item(ByVal Key As String) As String
         Get
             Dim dv As New DataView(_ds.Tables(0))
             Dim intRow As Integer = -1

@@ -1,0 +1,30 @@
+Imports System.Drawing.Printing
+
+''' <summary>
+''' The editor's text box: a RichTextBox that can print its own text page by page. The page is
+''' laid out with Graphics.MeasureString, so no Windows message is needed to format it.
+''' </summary>
+Public Class RichTextBoxPrintCtrl
+    Inherits RichTextBox
+
+    ''' <summary>
+    ''' Draws the text from charFrom up to charTo inside the page's margins, in the control's Font
+    ''' and ForeColor, and returns the index of the first character that did not fit (charTo when
+    ''' all of it did).
+    ''' </summary>
+    Public Function Print(ByVal charFrom As Integer, ByVal charTo As Integer, ByVal e As PrintPageEventArgs) As Integer
+        Dim PageText As String = Me.Text.Substring(charFrom, charTo - charFrom)
+        ' The page is laid out in points: Mono measures and draws printed text in points whatever
+        ' the page unit, while MarginBounds is in hundredths of an inch.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        Dim Margins As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
+        ' LineLimit keeps a line that would be cut at the bottom margin for the next page.
+        Dim Format As New StringFormat(StringFormatFlags.LineLimit)
+        Dim CharsFitted, LinesFilled As Integer
+        e.Graphics.MeasureString(PageText, Me.Font, Margins.Size, Format, CharsFitted, LinesFilled)
+        Using TextBrush As New SolidBrush(Me.ForeColor)
+            e.Graphics.DrawString(PageText.Substring(0, CharsFitted), Me.Font, TextBrush, Margins, Format)
+        End Using
+        Return charFrom + CharsFitted
+    End Function
+End Class
