@@ -122,7 +122,7 @@ Partial Class FindAndReplace
         Me.TextBox3.Name = "TextBox3"
         Me.TextBox3.Size = New System.Drawing.Size(16, 20)
         Me.TextBox3.TabIndex = 9
-        Me.TextBox3.Text = ""
+        Me.TextBox3.Text = "0"
         Me.TextBox3.Visible = False
         '
         'FindAndReplace
