@@ -27,4 +27,20 @@ Public Class RichTextBoxPrintCtrl
         End Using
         Return charFrom + CharsFitted
     End Function
+
+    ' The callers show, read or replace the selection after a Find, so each Find selects the match
+    ' it returns, as the control does on Windows; under Mono it only returns the index.
+    Public Overloads Function Find(ByVal str As String) As Integer
+        Return Find(str, 0, RichTextBoxFinds.None)
+    End Function
+
+    Public Overloads Function Find(ByVal str As String, ByVal options As RichTextBoxFinds) As Integer
+        Return Find(str, 0, options)
+    End Function
+
+    Public Overloads Function Find(ByVal str As String, ByVal start As Integer, ByVal options As RichTextBoxFinds) As Integer
+        Dim Index As Integer = MyBase.Find(str, start, options)
+        If Index <> -1 Then Me.Select(Index, str.Length)
+        Return Index
+    End Function
 End Class
