@@ -32,7 +32,9 @@ Public Class FrmMain
 #Region "Form Functions"
     Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If MinimiseToTray Then
-            If Me.WindowState = FormWindowState.Minimized Then
+            ' With the icon shown the window is being restored from the tray: under Mono, Show raises
+            ' Resize while the state still reads Minimized, and hiding again would keep it away.
+            If Me.WindowState = FormWindowState.Minimized And Not Me.NotifyIcon1.Visible Then
                 If Me.Text.Length < 64 Then
                     Me.NotifyIcon1.Text = Me.Text
                 Else
@@ -101,12 +103,15 @@ Public Class FrmMain
             If CDbl(Settingtoload) > 0 Then
                 If CDbl(Settingtoload) < (GetScreenResolution.Width - 5) Then
                     Me.Left = (CInt(Settingtoload))
+                    ' Mono places the form by StartPosition after Load, which would undo this.
+                    Me.StartPosition = FormStartPosition.Manual
                 End If
             End If
             Settingtoload = myConfig.Item("FormPosVertical")
             If CDbl(Settingtoload) > 0 Then
                 If CDbl(Settingtoload) < (GetScreenResolution.Height - 5) Then
                     Me.Top = (CInt(Settingtoload))
+                    Me.StartPosition = FormStartPosition.Manual
                 End If
             End If
 
