@@ -6,6 +6,9 @@
 ''' dialogs answered from a WinForms timer while the click that opened them waits.
 ''' </summary>
 Friend Module Ui
+    ''' <summary>The last dialog that Answer answered.</summary>
+    Public LastDialog As Form
+
     Function ShowMain() As FrmMain
         Dim Main As New FrmMain
         Main.Show()
@@ -32,6 +35,7 @@ Friend Module Ui
                     End If
                     Done += 1
                     Answered &= StepParts(0) & ";"
+                    LastDialog = Dialog
                     CType(Controls.First(Function(c) c.Text = StepParts(1)), Button).PerformClick()
                     Return
                 End If
@@ -47,9 +51,19 @@ Friend Module Ui
     End Function
 
     ''' <summary>Closes the main window, answering No if it asks to save.</summary>
-    Sub CloseMain(ByVal Main As FrmMain)
-        Answer(AddressOf Main.Close, "Save First?|No")
-    End Sub
+    Function CloseMain(ByVal Main As FrmMain) As String
+        Return Answer(AddressOf Main.Close, "Save First?|No")
+    End Function
+
+    ''' <summary>Handles the window's events until Condition holds, for five seconds at most.</summary>
+    Function WaitFor(ByVal Condition As Func(Of Boolean)) As Boolean
+        Dim Until As Date = Now.AddSeconds(5)
+        While Not Condition() AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return Condition()
+    End Function
 
     Function TempFile(ByVal Name As String, Optional ByVal Content As String = Nothing) As String
         Dim FilePath As String = Path.Combine(Path.GetTempPath(), "notekeeper tests", Name)

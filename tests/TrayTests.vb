@@ -1,0 +1,34 @@
+Public Class TrayTests
+    <Fact>
+    Public Sub MinimisingGoesToTheTrayOrTheTaskBarAsChosen()
+        Dim Main As FrmMain = ShowMain()
+        ' Minimising needs a window manager; openbox stands in for the desktop's.
+        Dim WindowManager As Process = Process.Start("openbox", "--sm-disable")
+        Try
+            Threading.Thread.Sleep(1000)
+            Main.MnuMinTaskBar.PerformClick()
+            Main.WindowState = FormWindowState.Minimized
+            Assert.True(WaitFor(Function() Main.WindowState = FormWindowState.Minimized))
+            Assert.True(Main.Visible)
+            Assert.False(Main.NotifyIcon1.Visible)
+            Main.WindowState = FormWindowState.Normal
+            Assert.True(WaitFor(Function() Main.WindowState = FormWindowState.Normal))
+
+            Main.MnuMinTray.PerformClick()
+            For Each Title As String In {New String("x"c, 63), New String("y"c, 64)}
+                Main.Text = Title
+                Main.WindowState = FormWindowState.Minimized
+                Assert.True(WaitFor(Function() Not Main.Visible))
+                Assert.True(Main.NotifyIcon1.Visible)
+                Assert.Equal(If(Title.Length < 64, Title, New String("y"c, 60) & "..."), Main.NotifyIcon1.Text)
+
+                Main.MnuContextRestore.PerformClick()
+                Assert.True(WaitFor(Function() Main.Visible AndAlso Main.WindowState = FormWindowState.Normal))
+                Assert.False(Main.NotifyIcon1.Visible)
+            Next
+        Finally
+            WindowManager.Kill()
+            CloseMain(Main)
+        End Try
+    End Sub
+End Class
