@@ -3,9 +3,11 @@ Public Class TrayTests
     Public Sub MinimisingGoesToTheTrayOrTheTaskBarAsChosen()
         Dim Main As FrmMain = ShowMain()
         ' Minimising needs a window manager; openbox stands in for the desktop's.
-        Dim WindowManager As Process = Process.Start("openbox", "--sm-disable")
+        Dim Ready As String = TempFile("openbox ready", "")
+        File.Delete(Ready)
+        Dim WindowManager As Process = Process.Start("openbox", "--sm-disable --startup ""touch '" & Ready & "'""")
         Try
-            Threading.Thread.Sleep(1000)
+            Assert.True(WaitFor(Function() File.Exists(Ready)))
             Main.MnuMinTaskBar.PerformClick()
             Main.WindowState = FormWindowState.Minimized
             Assert.True(WaitFor(Function() Main.WindowState = FormWindowState.Minimized))
