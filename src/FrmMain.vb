@@ -294,7 +294,9 @@ Public Class FrmMain
     End Sub
     Private Sub MnuFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFont.Click
         If Me.FontDialog1.ShowDialog() = DialogResult.OK Then
-            TxtMain.SelectionFont = Me.FontDialog1.Font
+            ' The text gets its own copy: Mono's dialog disposes its font when the choice changes,
+            ' and Mono's text box keeps the very font it is given.
+            TxtMain.SelectionFont = CType(Me.FontDialog1.Font.Clone(), Font)
             ' Set here so a font change counts as an unsaved edit.
             Changed = True
         End If
@@ -454,7 +456,8 @@ Public Class FrmMain
         Select Case Etype
             Case CStr(MouseButtons.Right)
                 If Me.FontDialog1.ShowDialog() = DialogResult.OK Then
-                    TxtMain.SelectionFont = Me.FontDialog1.Font
+                    ' A copy, as in MnuFont_Click.
+                    TxtMain.SelectionFont = CType(Me.FontDialog1.Font.Clone(), Font)
                     Changed = True
                 End If
             Case CStr(MouseButtons.Left)

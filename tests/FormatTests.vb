@@ -37,11 +37,17 @@ Public Class FormatTests
         Assert.Equal(Color.Red.ToArgb(), Main.TxtMain.SelectionColor.ToArgb())
         Assert.True(Changed(Main))
 
-        ' A right click in the text opens the font dialog too.
-        Main.FontDialog1.Font = New Font(FontFamily.GenericSerif, 12)
+        ' A right click in the text opens the font dialog too, here choosing Italic for "words".
+        ' Mono's dialog then disposes the font it gave before, which "Bold" still shows in.
+        Main.TxtMain.Select(5, 5)
         Dim OnMouseDown As MethodInfo = GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Assert.Equal("Font;", Answer(Sub() OnMouseDown.Invoke(Main.TxtMain, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)}), "Font|OK"))
-        Assert.Equal(12, Main.TxtMain.SelectionFont.Size)
+        Dim Italic As Action(Of Form) = Sub(Dialog) Dialog.Controls.OfType(Of ListBox).First(Function(l) l.Items.Contains("Italic")).SelectedItem = "Italic"
+        Assert.Equal("Font;", Answer(Sub() OnMouseDown.Invoke(Main.TxtMain, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)}), Italic, "Font|OK"))
+        Assert.True(Main.TxtMain.SelectionFont.Italic)
+        Main.TxtMain.Select(0, 4)
+        Assert.Equal(20, Main.TxtMain.SelectionFont.Size)
+        Assert.False(Main.TxtMain.SelectionFont.Italic)
+        Main.TxtMain.DrawToBitmap(New Bitmap(Main.TxtMain.Width, Main.TxtMain.Height), Main.TxtMain.ClientRectangle)
         CloseMain(Main)
     End Sub
 End Class

@@ -9,6 +9,11 @@ Friend Module Ui
     ''' <summary>The last dialog that Answer answered.</summary>
     Public LastDialog As Form
 
+    ' An error in the program's handlers fails the test, where Mono would show its error box.
+    Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) Throw e.Exception
+    End Sub
+
     Function ShowMain() As FrmMain
         Dim Main As New FrmMain
         Main.Show()
@@ -21,6 +26,11 @@ Friend Module Ui
     ''' "Title|Button" or "Title|Button|File name" for a file dialog. Returns the titles answered.
     ''' </summary>
     Function Answer(ByVal Action As Action, ByVal ParamArray Steps() As String) As String
+        Return Answer(Action, Nothing, Steps)
+    End Function
+
+    ''' <summary>As Answer, with Choose making the user's choice in each dialog before its button.</summary>
+    Function Answer(ByVal Action As Action, ByVal Choose As Action(Of Form), ByVal ParamArray Steps() As String) As String
         Dim Answered As String = ""
         Dim Done As Integer
         Dim Ticker As New Timer With {.Interval = 50}
@@ -36,6 +46,7 @@ Friend Module Ui
                     Done += 1
                     Answered &= StepParts(0) & ";"
                     LastDialog = Dialog
+                    If Choose IsNot Nothing Then Choose(Dialog)
                     CType(Controls.First(Function(c) c.Text = StepParts(1)), Button).PerformClick()
                     Return
                 End If
