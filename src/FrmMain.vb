@@ -241,6 +241,11 @@ Public Class FrmMain
             End Try
         End If
     End Sub
+    Private Sub FrmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        ' Under Mono the program does not end while the tray icon is still shown, as it is when
+        ' the window closes through the icon's Exit.
+        Me.NotifyIcon1.Visible = False
+    End Sub
     Private Sub MnuMinTray_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuMinTray.Click
         MnuMinTray.Checked = True
         MnuMinTaskBar.Checked = False

@@ -28,6 +28,16 @@ Public Class TrayTests
                 Assert.True(WaitFor(Function() Main.Visible AndAlso Main.WindowState = FormWindowState.Normal))
                 Assert.False(Main.NotifyIcon1.Visible)
             Next
+
+            ' Exit from the icon's menu asks first; Cancel keeps the icon, No ends the program.
+            Main.TxtMain.Text = "unsaved"
+            Main.WindowState = FormWindowState.Minimized
+            Assert.True(WaitFor(Function() Main.NotifyIcon1.Visible))
+            Answer(AddressOf Main.MnuContextExit.PerformClick, "Save First?|Cancel")
+            Assert.True(Main.NotifyIcon1.Visible)
+            Assert.Equal("Save First?;", Answer(AddressOf Main.MnuContextExit.PerformClick, "Save First?|No"))
+            Assert.True(Main.IsDisposed)
+            Assert.False(Main.NotifyIcon1.Visible)
         Finally
             WindowManager.Kill()
             CloseMain(Main)
