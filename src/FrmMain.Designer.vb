@@ -68,7 +68,7 @@ Partial Class FrmMain
         Me.PageSetupDialog1 = New System.Windows.Forms.PageSetupDialog
         Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         Me.TxtMain = New NoteKeeper.RichTextBoxPrintCtrl
-        Me.TxtWordWrapTemp = New System.Windows.Forms.RichTextBox
+        Me.TxtWordWrapTemp = New NoteKeeper.RichTextBoxPrintCtrl
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
         Me.MnuContextRestore = New System.Windows.Forms.MenuItem
@@ -424,7 +424,7 @@ Partial Class FrmMain
     Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
-    Friend WithEvents TxtWordWrapTemp As System.Windows.Forms.RichTextBox
+    Friend WithEvents TxtWordWrapTemp As NoteKeeper.RichTextBoxPrintCtrl
     Friend WithEvents MnuDelete As System.Windows.Forms.MenuItem
     Friend WithEvents TxtMain As NoteKeeper.RichTextBoxPrintCtrl
     Friend WithEvents MnuRedo As System.Windows.Forms.MenuItem

@@ -28,6 +28,23 @@ Public Class RichTextBoxPrintCtrl
         Return charFrom + CharsFitted
     End Function
 
+    ''' <summary>
+    ''' The text as RTF. Under Mono, setting it turns the final \par into one more newline, so the
+    ''' setter takes that newline off again and a copy through Rtf keeps the text as it was.
+    ''' </summary>
+    Public Shadows Property Rtf() As String
+        Get
+            Return MyBase.Rtf
+        End Get
+        Set(ByVal value As String)
+            MyBase.Rtf = value
+            If Me.Text.EndsWith(vbLf) Then
+                Me.Select(Me.TextLength - 1, 1)
+                Me.SelectedText = ""
+            End If
+        End Set
+    End Property
+
     ' The callers show, read or replace the selection after a Find, so each Find selects the match
     ' it returns, as the control does on Windows; under Mono it only returns the index.
     Public Overloads Function Find(ByVal str As String) As Integer

@@ -19,8 +19,7 @@ Public Class FormatTests
         Main.MnuWrap.PerformClick()
         Assert.True(Main.TxtMain.WordWrap)
         Assert.True(Main.MnuWrap.Checked)
-        ' Under Mono each RTF copy adds an empty paragraph at the end.
-        Assert.Equal("Bold words", Main.TxtMain.Text.TrimEnd())
+        Assert.Equal("Bold words", Main.TxtMain.Text)
         Main.TxtMain.Select(0, 4)
         Assert.True(Main.TxtMain.SelectionFont.Bold)
         Assert.True(Changed(Main))
@@ -48,6 +47,12 @@ Public Class FormatTests
         Assert.Equal(20, Main.TxtMain.SelectionFont.Size)
         Assert.False(Main.TxtMain.SelectionFont.Italic)
         Main.TxtMain.DrawToBitmap(New Bitmap(Main.TxtMain.Width, Main.TxtMain.Height), Main.TxtMain.ClientRectangle)
+
+        Main.MnuWrap.PerformClick()
+        Assert.False(Main.TxtMain.WordWrap)
+        Assert.Equal("Bold words", Main.TxtMain.Text)
+        Main.TxtMain.Select(5, 5)
+        Assert.True(Main.TxtMain.SelectionFont.Italic)
         CloseMain(Main)
     End Sub
 End Class

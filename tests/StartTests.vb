@@ -1,5 +1,12 @@
 Public Class StartTests
     <Fact>
+    Public Sub StartWithNoFileGivesAnEmptyUnchangedDocument()
+        Dim Main As FrmMain = ShowMain()
+        Assert.Equal("", Main.TxtMain.Text)
+        Assert.Equal("", CloseMain(Main))
+    End Sub
+
+    <Fact>
     Public Sub StartWithAFileLoadsItShowsItsPathAndSavesBackToIt()
         Dim TextPath As String = TempFile("plain note.txt", "first line" & vbLf & "{\b not rtf}")
         ModMain.ArgFileName = TextPath
