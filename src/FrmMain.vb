@@ -374,7 +374,11 @@ Public Class FrmMain
     Private Sub MnuPrintPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuPrintPreview.Click
         ' The preview opens maximised.
         Me.PrintPreviewDialog1.WindowState = FormWindowState.Maximized
+        ' Mono's preview leaves its own controller on the document, and Print would then draw
+        ' previews, so the one before it is put back.
+        Dim Controller As System.Drawing.Printing.PrintController = Me.PrintDocument1.PrintController
         Me.PrintPreviewDialog1.ShowDialog()
+        Me.PrintDocument1.PrintController = Controller
     End Sub
 #End Region
 #Region "Edit Menu Functionality"

@@ -14,14 +14,19 @@ Public Class RichTextBoxPrintCtrl
     ''' </summary>
     Public Function Print(ByVal charFrom As Integer, ByVal charTo As Integer, ByVal e As PrintPageEventArgs) As Integer
         Dim PageText As String = Me.Text.Substring(charFrom, charTo - charFrom)
-        ' The page is laid out in points: Mono measures and draws printed text in points whatever
+        ' The page is laid out in points: Mono draws text on a printer's page in points whatever
         ' the page unit, while MarginBounds is in hundredths of an inch.
         e.Graphics.PageUnit = GraphicsUnit.Point
         Dim Margins As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
-        ' LineLimit keeps a line that would be cut at the bottom margin for the next page.
-        Dim Format As New StringFormat(StringFormatFlags.LineLimit)
+        ' LineLimit keeps a line that would be cut at the bottom margin for the next page. NoClip
+        ' keeps the whole text on a preview page, where Mono draws it in pixels but clips in points.
+        Dim Format As New StringFormat(StringFormatFlags.LineLimit Or StringFormatFlags.NoClip)
         Dim CharsFitted, LinesFilled As Integer
-        e.Graphics.MeasureString(PageText, Me.Font, Margins.Size, Format, CharsFitted, LinesFilled)
+        ' Measured on the screen, so the print and its preview break alike: Mono spaces the lines
+        ' wider on a preview page than on a printer's.
+        Using Screen As Graphics = Me.CreateGraphics()
+            Screen.MeasureString(PageText, Me.Font, Margins.Size, Format, CharsFitted, LinesFilled)
+        End Using
         Using TextBrush As New SolidBrush(Me.ForeColor)
             e.Graphics.DrawString(PageText.Substring(0, CharsFitted), Me.Font, TextBrush, Margins, Format)
         End Using

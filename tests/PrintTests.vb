@@ -2,45 +2,52 @@ Imports System.Drawing.Printing
 Imports System.Reflection
 
 Public Class PrintTests
-    ''' <summary>Hands each page a bitmap in place of the printer's page.</summary>
-    Private Class BitmapPrintController
-        Inherits PrintController
-        Public Pages As New List(Of Bitmap)
-        Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
-            Pages.Add(New Bitmap(e.PageBounds.Width, e.PageBounds.Height))
-            Return Graphics.FromImage(Pages.Last)
-        End Function
-    End Class
-
     <Fact>
-    Public Sub ALongTextIsPrintedPageByPageEveryCharacterOnce()
+    Public Sub PrintAndPreviewBreakALongTextAlikeAndShowEveryLine()
         Dim Main As FrmMain = ShowMain()
         Main.TxtMain.Text = String.Join(vbLf, Enumerable.Range(1, 150).Select(Function(i) "line " & i))
         ' checkPrint is where FrmMain starts its next page.
         Dim CheckPrint As FieldInfo = GetType(FrmMain).GetField("checkPrint", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim PageStarts As New List(Of Integer) From {0}
+        Dim PageStarts As New List(Of Integer)
+        AddHandler Main.PrintDocument1.BeginPrint, Sub(sender, e) PageStarts = New List(Of Integer) From {0}
         AddHandler Main.PrintDocument1.PrintPage, Sub(sender, e) PageStarts.Add(CInt(CheckPrint.GetValue(Main)))
-        Dim Controller As New BitmapPrintController
-        Main.PrintDocument1.PrintController = Controller
 
+        ' After a look at the preview, File > Print prints to the printer.
+        Answer(AddressOf Main.MnuPrintPreview.PerformClick, Sub(Dialog) Dialog.Close(), "")
+        Assert.False(Main.PrintDocument1.PrintController.IsPreview)
+        Assert.Equal("Print;", Answer(AddressOf Main.MnuPrint.PerformClick, "Print|OK"))
+        Dim Printed As List(Of Integer) = PageStarts
+
+        ' The preview's pages break where the printed ones do, and show every line of them.
+        Dim Preview As New PreviewPrintController
+        Main.PrintDocument1.PrintController = Preview
         Main.PrintDocument1.Print()
-
-        Assert.True(Controller.Pages.Count > 1)
-        Assert.Equal(Controller.Pages.Count + 1, PageStarts.Count)
+        Assert.Equal(Printed, PageStarts)
+        Dim Pages() As PreviewPageInfo = Preview.GetPreviewPageInfo()
+        Assert.True(Pages.Length > 1)
         Assert.Equal(Main.TxtMain.TextLength, PageStarts.Last)
-        For Page As Integer = 1 To Controller.Pages.Count
-            ' Each page goes on where the last one ended, breaks at the end of a line and has ink
-            ' near its top.
-            Assert.True(PageStarts(Page) > PageStarts(Page - 1))
-            If Page < Controller.Pages.Count Then Assert.Equal(vbLf(0), Main.TxtMain.Text(PageStarts(Page) - 1))
-            Dim Ink As Boolean = False
-            For X As Integer = 0 To 400 Step 2
-                For Y As Integer = 0 To 200 Step 2
-                    Ink = Ink Or Controller.Pages(Page - 1).GetPixel(X, Y).A > 0
-                Next
-            Next
-            Assert.True(Ink)
+        For Page As Integer = 1 To Pages.Length
+            ' Each page breaks at the end of a line.
+            If Page < Pages.Length Then Assert.Equal(vbLf(0), Main.TxtMain.Text(PageStarts(Page) - 1))
+            Dim PageText As String = Main.TxtMain.Text.Substring(PageStarts(Page - 1), PageStarts(Page) - PageStarts(Page - 1))
+            Assert.Equal(PageText.TrimEnd(vbLf(0)).Split(vbLf(0)).Length, InkBands(CType(Pages(Page - 1).Image, Bitmap)))
         Next
         CloseMain(Main)
     End Sub
+
+    ''' <summary>Counts the bands of rows with ink on a page: one for each line of short text.</summary>
+    Private Function InkBands(ByVal Page As Bitmap) As Integer
+        Dim Bands As Integer
+        Dim Above As Boolean
+        For Y As Integer = 0 To Page.Height - 1
+            Dim Inked As Boolean = False
+            For X As Integer = 0 To Page.Width \ 2
+                Dim Pixel As Color = Page.GetPixel(X, Y)
+                Inked = Inked Or (Pixel.A > 0 AndAlso Pixel.GetBrightness() < 0.6)
+            Next
+            If Inked And Not Above Then Bands += 1
+            Above = Inked
+        Next
+        Return Bands
+    End Function
 End Class

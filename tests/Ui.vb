@@ -23,7 +23,8 @@ Friend Module Ui
 
     ''' <summary>
     ''' Runs Action while a timer answers the dialogs it opens, in order. Each step is
-    ''' "Title|Button" or "Title|Button|File name" for a file dialog. Returns the titles answered.
+    ''' "Title|Button", "Title|Button|File name" for a file dialog, or "Title" for one that Choose
+    ''' closes. Returns the titles answered.
     ''' </summary>
     Function Answer(ByVal Action As Action, ByVal ParamArray Steps() As String) As String
         Return Answer(Action, Nothing, Steps)
@@ -47,7 +48,7 @@ Friend Module Ui
                     Answered &= StepParts(0) & ";"
                     LastDialog = Dialog
                     If Choose IsNot Nothing Then Choose(Dialog)
-                    CType(Controls.First(Function(c) c.Text = StepParts(1)), Button).PerformClick()
+                    If StepParts.Length > 1 Then CType(Controls.First(Function(c) c.Text = StepParts(1)), Button).PerformClick()
                     Return
                 End If
             Next
