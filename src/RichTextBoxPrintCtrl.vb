@@ -43,12 +43,23 @@ Public Class RichTextBoxPrintCtrl
         End Get
         Set(ByVal value As String)
             MyBase.Rtf = value
-            If Me.Text.EndsWith(vbLf) Then
-                Me.Select(Me.TextLength - 1, 1)
-                Me.SelectedText = ""
-            End If
+            TakeOffLastNewline()
         End Set
     End Property
+
+    ' Mono's LoadFile of RTF also turns the final \par, which its SaveFile always writes, into one
+    ' more newline; taking it off here keeps a file's text as it was through each open and save.
+    Public Overloads Sub LoadFile(ByVal path As String, ByVal fileType As RichTextBoxStreamType)
+        MyBase.LoadFile(path, fileType)
+        If fileType = RichTextBoxStreamType.RichText Then TakeOffLastNewline()
+    End Sub
+
+    Private Sub TakeOffLastNewline()
+        If Me.Text.EndsWith(vbLf) Then
+            Me.Select(Me.TextLength - 1, 1)
+            Me.SelectedText = ""
+        End If
+    End Sub
 
     ' The callers show, read or replace the selection after a Find, so each Find selects the match
     ' it returns, as the control does on Windows; under Mono it only returns the index.

@@ -45,9 +45,13 @@ Public Class FileTests
         Dim RtfPath As String = TempFile("opened.rtf", "{\rtf1\ansi {\b Bold} words}")
         Main.TxtMain.Text = "also thrown away"
         Assert.Equal("Save First?;Open;", Answer(AddressOf Main.MnuOpen.PerformClick, "Save First?|No", "Open|Open|" & RtfPath))
-        Assert.Equal("Bold words", Main.TxtMain.Text.TrimEnd())
+        Assert.Equal("Bold words", Main.TxtMain.Text)
         Assert.Equal("NoteKeeper 1.2 (" & RtfPath & ")", Main.Text)
         Assert.Equal(RtfPath, Main.SaveFile1.FileName)
+        ' Saved and opened again, the text is still the same.
+        Main.MnuSave.PerformClick()
+        Assert.Equal("Open;", Answer(AddressOf Main.MnuOpen.PerformClick, "Open|Open|" & RtfPath))
+        Assert.Equal("Bold words", Main.TxtMain.Text)
         ' Loading is no change, so closing does not ask.
         Assert.Equal("", CloseMain(Main))
     End Sub

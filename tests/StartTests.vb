@@ -18,10 +18,10 @@ Public Class StartTests
         Assert.Equal("edited", File.ReadAllText(TextPath))
         CloseMain(Main)
 
-        Dim RtfPath As String = TempFile("rich note.rtf", "{\rtf1\ansi {\b Bold} words}")
+        Dim RtfPath As String = TempFile("rich note.rtf", "{\rtf1\ansi {\b Bold} words\par }")
         ModMain.ArgFileName = RtfPath
         Main = ShowMain()
-        Assert.Equal("Bold words", Main.TxtMain.Text.TrimEnd())
+        Assert.Equal("Bold words", Main.TxtMain.Text)
         Assert.Equal("NoteKeeper 1.2 (" & RtfPath & ")", Main.Text)
         CloseMain(Main)
     End Sub
