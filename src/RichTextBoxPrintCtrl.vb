@@ -47,8 +47,8 @@ Public Class RichTextBoxPrintCtrl
         End Set
     End Property
 
-    ' Mono's LoadFile of RTF also turns the final \par, which its SaveFile always writes, into one
-    ' more newline; taking it off here keeps a file's text as it was through each open and save.
+    ' Mono's LoadFile of RTF also turns a final \par, as its SaveFile often writes, into one more
+    ' newline; taking it off here keeps a file's text as it was through each open and save.
     Public Overloads Sub LoadFile(ByVal path As String, ByVal fileType As RichTextBoxStreamType)
         MyBase.LoadFile(path, fileType)
         If fileType = RichTextBoxStreamType.RichText Then TakeOffLastNewline()
