@@ -26,8 +26,8 @@ Public Class FindAndReplace
         Dim lengthDiff As Integer
         Dim searchStart As Integer = 0
         ' After SelectedText is assigned, SelectionStart sits after the inserted text, so the next
-        ' search starts past the replacement. RichTextBoxFinds.None ignores case.
-        While F1.TxtMain.Find(find, searchStart, RichTextBoxFinds.None) <> -1
+        ' search starts past the replacement. Unless Case Sensitive is checked, the search ignores case.
+        While F1.TxtMain.Find(find, searchStart, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1
             F1.TxtMain.SelectedText = replaceWith
             searchStart = F1.TxtMain.SelectionStart
             lengthDiff = lengthDiff + replaceWith.Length
@@ -35,7 +35,7 @@ Public Class FindAndReplace
     End Sub
     Private Sub findAndReplace(ByVal find As String, ByVal replaceWith As String)
         ' Find selects the match, and assigning SelectedText overwrites that selection.
-        If F1.TxtMain.Find(find) <> -1 Then
+        If F1.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1 Then
             If ChkCaseSensitive.Checked Then
                 F1.TxtMain.Find(find, RichTextBoxFinds.MatchCase)
                 F1.TxtMain.SelectedText = replaceWith
@@ -46,17 +46,17 @@ Public Class FindAndReplace
         End If
     End Sub
     Private Sub Find(ByVal find As String)
-        If (F1.TxtMain.Find(find) = -1) Then
+        If (F1.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) = -1) Then
             MessageBox.Show("Search text could not be found", "Cant Find...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             If ChkCaseSensitive.Checked Then
                 ' Stores the match index plus one, so Find Next resumes one character later. A
                 ' match at 10 gives 11; no further match gives -1 + 1 = 0, restarting from the
                 ' beginning.
-                FindLocation = F1.TxtMain.Find(find, FindLocation, RichTextBoxFinds.MatchCase) + 1
+                FindLocation = F1.TxtMain.Find(find, Math.Min(FindLocation, F1.TxtMain.TextLength), RichTextBoxFinds.MatchCase) + 1
                 TextBox3.Text = FindLocation
             Else
-                FindLocation = F1.TxtMain.Find(find, FindLocation, RichTextBoxFinds.None) + 1
+                FindLocation = F1.TxtMain.Find(find, Math.Min(FindLocation, F1.TxtMain.TextLength), RichTextBoxFinds.None) + 1
                 TextBox3.Text = FindLocation
             End If
         End If

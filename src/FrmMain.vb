@@ -431,7 +431,7 @@ Public Class FrmMain
             If FindReplaceDialog.ChkCaseSensitive.Checked = False Then
                 'non case sensitive
                 'Beleive there is a bug in .net richtext find as found this work around
-                FindLocation = CInt(FindReplaceDialog.TextBox3.Text)
+                FindLocation = Math.Min(CInt(FindReplaceDialog.TextBox3.Text), TxtMain.TextLength)
                 ' Find returns -1 when nothing matches, so the stored start becomes 0 and the next
                 ' F3 searches again from the top. A match at 10 stores "11", so the next search
                 ' starts one character past that match.
@@ -439,7 +439,7 @@ Public Class FrmMain
             Else
                 ' case sensitive
                 'Beleive there is a bug in .net richtext find as found this work around
-                FindLocation = CInt(FindReplaceDialog.TextBox3.Text)
+                FindLocation = Math.Min(CInt(FindReplaceDialog.TextBox3.Text), TxtMain.TextLength)
                 FindReplaceDialog.TextBox3.Text = (CStr(TxtMain.Find(FindReplaceDialog.TextBox1.Text, FindLocation, RichTextBoxFinds.MatchCase) + 1))
             End If
         Else

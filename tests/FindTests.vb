@@ -35,7 +35,8 @@ Public Class FindTests
         Dialog.BtnFind.PerformClick()
         Assert.Equal("8:cat", Selected())
 
-        Dialog.TextBox1.Text = "dog"
+        ' A word that stands only in another case is not found.
+        Dialog.TextBox1.Text = "CAT"
         Assert.Equal("Cant Find...;", Answer(AddressOf Dialog.BtnFind.PerformClick, "Cant Find...|OK"))
         Dialog.BtnClose.PerformClick()
         Assert.False(Dialog.Visible)
@@ -44,17 +45,28 @@ Public Class FindTests
 
     <Fact>
     Public Sub ReplaceChangesTheFirstMatchAndReplaceAllEveryMatch()
-        Open("one two One two")
+        Open("one two One two ONE")
         Dialog.TextBox1.Text = "two"
         Dialog.TextBox2.Text = "2"
         Dialog.BtnReplace.PerformClick()
-        Assert.Equal("one 2 One two", Main.TxtMain.Text)
+        Assert.Equal("one 2 One two ONE", Main.TxtMain.Text)
+
+        ' With Case Sensitive checked, both pass over a match in another case.
+        Dialog.ChkCaseSensitive.Checked = True
+        Dialog.TextBox1.Text = "TWO"
+        Dialog.BtnReplace.PerformClick()
+        Assert.Equal("one 2 One two ONE", Main.TxtMain.Text)
+        Dialog.TextBox1.Text = "One"
+        Dialog.TextBox2.Text = "1"
+        Dialog.BtnReplaceAll.PerformClick()
+        Assert.Equal("one 2 1 two ONE", Main.TxtMain.Text)
+        Dialog.ChkCaseSensitive.Checked = False
 
         ' The replacement holds the searched text, so Replace All must go on after it to end.
         Dialog.TextBox1.Text = "one"
         Dialog.TextBox2.Text = "one!"
         Dialog.BtnReplaceAll.PerformClick()
-        Assert.Equal("one! 2 one! two", Main.TxtMain.Text)
+        Assert.Equal("one! 2 1 two one!", Main.TxtMain.Text)
         CloseMain(Main)
     End Sub
 
