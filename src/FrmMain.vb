@@ -175,7 +175,7 @@ Public Class FrmMain
             ' Cancel.
             If CDbl(saveit) = 6 Then  'yes
                 ' An empty FileName means the document was never saved or opened. If this dialog
-                ' is cancelled, nothing is saved and closing still goes ahead.
+                ' is cancelled, nothing is saved and the form stays open.
                 If Me.SaveFile1.FileName = "" Then
                     Me.SaveFile1.DefaultExt = "*.txt"
                     Me.SaveFile1.Filter = "Text Files (*.TXT)|*.txt|Rich Text Format Files (*RTF)|*.rtf|All Files (*.*)|*.*"
@@ -188,6 +188,9 @@ Public Class FrmMain
                             TxtMain.SaveFile(Me.SaveFile1.FileName, RichTextBoxStreamType.PlainText)
                         End If
                         Changed = False
+                    Else
+                        e.Cancel = True
+                        Exit Sub
                     End If
                 Else
                     If Microsoft.VisualBasic.Right(Me.SaveFile1.FileName, 4) = ".rtf" Then

@@ -8,8 +8,11 @@ Public Class SettingsTests
         Main.SetBounds(40, 30, 500, 300)
         Main.MnuWrap.PerformClick()
         Main.MnuMinTaskBar.PerformClick()
-        Main.SaveFile1.FileName = TempFile("exit.txt", "")
         Main.TxtMain.Text = "last words"
+        ' Closing the window, Yes and then Cancel in Save As keep it open, as Cancel does.
+        Assert.Equal("Save First?;Save As;", Answer(AddressOf Main.Close, "Save First?|Yes", "Save As|Cancel"))
+        Assert.True(Main.Visible)
+        Main.SaveFile1.FileName = TempFile("exit.txt", "")
 
         Answer(AddressOf Main.MnuExit.PerformClick, "Save First?|Cancel")
         Assert.True(Main.Visible)
