@@ -149,17 +149,22 @@ Public Class FrmMain
         If ArgFileName <> "" Then
             ' The check is case-sensitive, so "NOTE.RTF" loads as plain text and shows the raw RTF
             ' markup.
-            If Microsoft.VisualBasic.Right(ArgFileName, 4) = ".rtf" Then
-                'Rich Text Format
-                TxtMain.LoadFile(ArgFileName, RichTextBoxStreamType.RichText)
-            Else
-                'Plain text
-                TxtMain.LoadFile(ArgFileName, RichTextBoxStreamType.PlainText)
-            End If
-            Me.Text = "NoteKeeper 1.2 (" & ArgFileName & ")"
-            ' Seeding the save name makes a later Save write back to this file without asking for
-            ' a path.
-            Me.SaveFile1.FileName = ArgFileName 'sets the name to save to 
+            Try
+                If Microsoft.VisualBasic.Right(ArgFileName, 4) = ".rtf" Then
+                    'Rich Text Format
+                    TxtMain.LoadFile(ArgFileName, RichTextBoxStreamType.RichText)
+                Else
+                    'Plain text
+                    TxtMain.LoadFile(ArgFileName, RichTextBoxStreamType.PlainText)
+                End If
+                Me.Text = "NoteKeeper 1.2 (" & ArgFileName & ")"
+                ' Seeding the save name makes a later Save write back to this file without asking
+                ' for a path.
+                Me.SaveFile1.FileName = ArgFileName 'sets the name to save to 
+            Catch MyException As Exception
+                ' A file that cannot be read leaves a new, unnamed document.
+                MsgBox(MyException.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "NoteKeeper 1.2")
+            End Try
             ' Cleared so the argument file is only used once.
             ArgFileName = "" 'clear argument filename
             ' LoadFile raised TextChanged, so the flag is reset after loading.
@@ -310,11 +315,10 @@ Public Class FrmMain
         End If
     End Sub
     Private Sub MnuTextColour_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuTextColour.Click
-        ' The result of ShowDialog is not checked, so on Cancel the dialog's current Color is
-        ' applied and the document is still marked changed.
-        Me.ColorDialog1.ShowDialog()
-        TxtMain.SelectionColor = Me.ColorDialog1.Color
-        Changed = True
+        If Me.ColorDialog1.ShowDialog() = DialogResult.OK Then
+            TxtMain.SelectionColor = Me.ColorDialog1.Color
+            Changed = True
+        End If
     End Sub
 #End Region
 #Region "File Menu Functionality"

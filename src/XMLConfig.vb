@@ -220,9 +220,9 @@ Public Class XMLConfig
     ''' </summary>
     ''' -----------------------------------------------------------------------------
     Public Function KeyCount()
-        ' Rows removed with Remove stay in Rows until changes are accepted, so they are still
-        ' counted here.
-        KeyCount = _ds.Tables(0).Rows.Count
+        ' Rows removed with Remove stay in Rows until changes are accepted; a DataView leaves
+        ' them out.
+        KeyCount = New DataView(_ds.Tables(0)).Count
     End Function
 
 #End Region
