@@ -175,10 +175,8 @@ Public Class FrmMain
     End Sub
     Private Sub FrmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Changed = True Then
-            Dim saveit As String = CStr(MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning))
-            ' CStr of a DialogResult gives its numeric value, so "6" is Yes, "7" is No and "2" is
-            ' Cancel.
-            If CDbl(saveit) = 6 Then  'yes
+            Dim saveit As DialogResult = MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+            If saveit = DialogResult.Yes Then  'yes
                 ' An empty FileName means the document was never saved or opened. If this dialog
                 ' is cancelled, nothing is saved and the form stays open.
                 If Me.SaveFile1.FileName = "" Then
@@ -219,7 +217,7 @@ Public Class FrmMain
                 Catch MyException As Exception
                     'do nothing
                 End Try
-            ElseIf CDbl(saveit) = 7 Then 'no
+            ElseIf saveit = DialogResult.No Then 'no
                 Try
                     myConfig.Item("MinimiseToTray") = CStr(MinimiseToTray)
                     myConfig.Item("FormPosHorizontal") = CStr(Me.Left)
@@ -231,7 +229,7 @@ Public Class FrmMain
                 Catch MyException As Exception
                     'do nothing
                 End Try
-            ElseIf CDbl(saveit) = 2 Then 'cancel
+            ElseIf saveit = DialogResult.Cancel Then 'cancel
                 ' Cancel keeps the form open and does not write the settings.
                 e.Cancel = True
             End If
@@ -466,17 +464,15 @@ Public Class FrmMain
         Return SystemInformation.PrimaryMonitorSize
     End Function
     Private Sub TxtMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TxtMain.MouseDown
-        ' The button is compared as its numeric string. A right click opens the font dialog, and a
-        ' left click does nothing.
-        Dim Etype As String = CStr(e.Button)
-        Select Case Etype
-            Case CStr(MouseButtons.Right)
+        ' A right click opens the font dialog, and a left click does nothing.
+        Select Case e.Button
+            Case MouseButtons.Right
                 If Me.FontDialog1.ShowDialog() = DialogResult.OK Then
                     ' A copy, as in MnuFont_Click.
                     TxtMain.SelectionFont = CType(Me.FontDialog1.Font.Clone(), Font)
                     Changed = True
                 End If
-            Case CStr(MouseButtons.Left)
+            Case MouseButtons.Left
         End Select
     End Sub
 
@@ -506,8 +502,8 @@ Public Class FrmMain
     Private Sub Save(ByVal IsExit As Boolean, ByVal IsNew As Boolean, ByVal IsOpen As Boolean)
         If IsExit = True Then
             If Changed = True Then
-                Dim CloseFile As String = CStr(MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1))
-                If CDbl(CloseFile) = 6 Then
+                Dim CloseFile As DialogResult = MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                If CloseFile = DialogResult.Yes Then
                     'yes
                     'if new file
                     If Me.SaveFile1.FileName = "" Then
@@ -542,7 +538,7 @@ Public Class FrmMain
                     Me.AboutDialog.Close()
                     Me.FindReplaceDialog.Close()
 
-                ElseIf CDbl(CloseFile) = 7 Then
+                ElseIf CloseFile = DialogResult.No Then
                     'no
                     'exit
                     Changed = False
@@ -550,7 +546,7 @@ Public Class FrmMain
                     Me.AboutDialog.Close()
                     Me.FindReplaceDialog.Close()
 
-                ElseIf CDbl(CloseFile) = 2 Then
+                ElseIf CloseFile = DialogResult.Cancel Then
                     'cancel
                     Exit Sub
                 End If
@@ -566,8 +562,8 @@ Public Class FrmMain
         End If
         If IsNew = True Then
             If Changed = True Then
-                Dim CloseFile As String = CStr(MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1))
-                If CDbl(CloseFile) = 6 Then
+                Dim CloseFile As DialogResult = MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                If CloseFile = DialogResult.Yes Then
                     If Me.SaveFile1.FileName = "" Then
                         Me.SaveFile1.DefaultExt = "*.txt"
                         Me.SaveFile1.Filter = "Text Files (*.TXT)|*.txt|Rich Text Format Files (*RTF)|*.rtf|All Files (*.*)|*.*"
@@ -602,7 +598,7 @@ Public Class FrmMain
                     ' Clear raised TextChanged, so the flag is reset afterwards.
                     Changed = False
 
-                ElseIf CDbl(CloseFile) = 7 Then
+                ElseIf CloseFile = DialogResult.No Then
                     'no
                     With Me.TxtMain
                         .Clear()
@@ -611,7 +607,7 @@ Public Class FrmMain
                     Me.Text = "NoteKeeper 1.2 (New)"
                     Changed = False
 
-                ElseIf CDbl(CloseFile) = 2 Then
+                ElseIf CloseFile = DialogResult.Cancel Then
                     'cancel
                     Exit Sub
                 End If
@@ -629,8 +625,8 @@ Public Class FrmMain
         End If
         If IsOpen = True Then
             If Changed = True Then
-                Dim CloseFile As String = CStr(MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1))
-                If CDbl(CloseFile) = 6 Then
+                Dim CloseFile As DialogResult = MessageBox.Show("Do you want to save the changes", "Save First?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                If CloseFile = DialogResult.Yes Then
                     'yes
                     'if new file
                     If Me.SaveFile1.FileName = "" Then
@@ -659,9 +655,9 @@ Public Class FrmMain
                         Changed = False
                     End If
 
-                ElseIf CDbl(CloseFile) = 7 Then
+                ElseIf CloseFile = DialogResult.No Then
                     ' no
-                ElseIf CDbl(CloseFile) = 2 Then
+                ElseIf CloseFile = DialogResult.Cancel Then
                     'cancel
                     Exit Sub
                 End If
