@@ -27,7 +27,7 @@ Public Class FrmAbout
 
         ' Display The Username and Version.
         LblUserName.Text = Environment.UserName
-        LblVersion.Text = "Version " & CInt(Reflection.Assembly.GetExecutingAssembly.GetName.Version.Major) & "." & CInt(Reflection.Assembly.GetExecutingAssembly.GetName.Version.Minor) & " (Build " & CInt(Reflection.Assembly.GetExecutingAssembly.GetName.Version.Build) & "." & CInt(System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.Revision) & ")"
+        LblVersion.Text = "Version " & Reflection.Assembly.GetExecutingAssembly.GetName.Version.Major & "." & Reflection.Assembly.GetExecutingAssembly.GetName.Version.Minor & " (Build " & Reflection.Assembly.GetExecutingAssembly.GetName.Version.Build & "." & System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.Revision & ")"
 
     End Sub
 
