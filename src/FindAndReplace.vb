@@ -23,14 +23,12 @@ Public Class FindAndReplace
     End Sub
 
     Private Sub findAndReplaceAll(ByVal find As String, ByVal replaceWith As String)
-        Dim lengthDiff As Integer
         Dim searchStart As Integer = 0
         ' After SelectedText is assigned, SelectionStart sits after the inserted text, so the next
         ' search starts past the replacement. Unless Case Sensitive is checked, the search ignores case.
         While F1.TxtMain.Find(find, searchStart, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1
             F1.TxtMain.SelectedText = replaceWith
             searchStart = F1.TxtMain.SelectionStart
-            lengthDiff = lengthDiff + replaceWith.Length
         End While
     End Sub
     Private Sub findAndReplace(ByVal find As String, ByVal replaceWith As String)

@@ -414,7 +414,6 @@ Partial Class FrmMain
     Friend WithEvents SaveFile1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenFile1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents MnuPrintPreview As System.Windows.Forms.MenuItem
-    Friend WithEvents PrintPreview1 As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
     Friend WithEvents MnuMinTaskBar As System.Windows.Forms.MenuItem
     Friend WithEvents MnuMinTray As System.Windows.Forms.MenuItem
