@@ -17,8 +17,8 @@ Partial Class FindAndReplace
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtFindWhat As System.Windows.Forms.TextBox
+    Friend WithEvents TxtReplaceWith As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents BtnFind As System.Windows.Forms.Button
@@ -26,11 +26,11 @@ Partial Class FindAndReplace
     Friend WithEvents BtnReplaceAll As System.Windows.Forms.Button
     Friend WithEvents BtnClose As System.Windows.Forms.Button
     Friend WithEvents ChkCaseSensitive As System.Windows.Forms.CheckBox
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtFindLocation As System.Windows.Forms.TextBox
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(FindAndReplace))
-        Me.TextBox1 = New System.Windows.Forms.TextBox
-        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.TxtFindWhat = New System.Windows.Forms.TextBox
+        Me.TxtReplaceWith = New System.Windows.Forms.TextBox
         Me.BtnFind = New System.Windows.Forms.Button
         Me.BtnReplace = New System.Windows.Forms.Button
         Me.BtnReplaceAll = New System.Windows.Forms.Button
@@ -38,24 +38,24 @@ Partial Class FindAndReplace
         Me.Label2 = New System.Windows.Forms.Label
         Me.BtnClose = New System.Windows.Forms.Button
         Me.ChkCaseSensitive = New System.Windows.Forms.CheckBox
-        Me.TextBox3 = New System.Windows.Forms.TextBox
+        Me.TxtFindLocation = New System.Windows.Forms.TextBox
         Me.SuspendLayout()
         '
-        'TextBox1
+        'TxtFindWhat
         '
-        Me.TextBox1.Location = New System.Drawing.Point(24, 32)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(344, 20)
-        Me.TextBox1.TabIndex = 0
-        Me.TextBox1.Text = ""
+        Me.TxtFindWhat.Location = New System.Drawing.Point(24, 32)
+        Me.TxtFindWhat.Name = "TxtFindWhat"
+        Me.TxtFindWhat.Size = New System.Drawing.Size(344, 20)
+        Me.TxtFindWhat.TabIndex = 0
+        Me.TxtFindWhat.Text = ""
         '
-        'TextBox2
+        'TxtReplaceWith
         '
-        Me.TextBox2.Location = New System.Drawing.Point(24, 80)
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(344, 20)
-        Me.TextBox2.TabIndex = 1
-        Me.TextBox2.Text = ""
+        Me.TxtReplaceWith.Location = New System.Drawing.Point(24, 80)
+        Me.TxtReplaceWith.Name = "TxtReplaceWith"
+        Me.TxtReplaceWith.Size = New System.Drawing.Size(344, 20)
+        Me.TxtReplaceWith.TabIndex = 1
+        Me.TxtReplaceWith.Text = ""
         '
         'BtnFind
         '
@@ -116,20 +116,20 @@ Partial Class FindAndReplace
         Me.ChkCaseSensitive.TabIndex = 8
         Me.ChkCaseSensitive.Text = "Case Sensitive"
         '
-        'TextBox3
+        'TxtFindLocation
         '
-        Me.TextBox3.Location = New System.Drawing.Point(24, 136)
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(16, 20)
-        Me.TextBox3.TabIndex = 9
-        Me.TextBox3.Text = "0"
-        Me.TextBox3.Visible = False
+        Me.TxtFindLocation.Location = New System.Drawing.Point(24, 136)
+        Me.TxtFindLocation.Name = "TxtFindLocation"
+        Me.TxtFindLocation.Size = New System.Drawing.Size(16, 20)
+        Me.TxtFindLocation.TabIndex = 9
+        Me.TxtFindLocation.Text = "0"
+        Me.TxtFindLocation.Visible = False
         '
         'FindAndReplace
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(472, 166)
-        Me.Controls.Add(Me.TextBox3)
+        Me.Controls.Add(Me.TxtFindLocation)
         Me.Controls.Add(Me.ChkCaseSensitive)
         Me.Controls.Add(Me.BtnClose)
         Me.Controls.Add(Me.Label2)
@@ -137,8 +137,8 @@ Partial Class FindAndReplace
         Me.Controls.Add(Me.BtnReplaceAll)
         Me.Controls.Add(Me.BtnReplace)
         Me.Controls.Add(Me.BtnFind)
-        Me.Controls.Add(Me.TextBox2)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.TxtReplaceWith)
+        Me.Controls.Add(Me.TxtFindWhat)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "FindAndReplace"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -3,9 +3,9 @@ Imports System.Windows.Forms
 
 Public Class FindAndReplace
     ''' <summary>
-    ''' Must be set before any button is clicked; every search reads and edits F1.TxtMain.
+    ''' Must be set before any button is clicked; every search reads and edits MainForm.TxtMain.
     ''' </summary>
-    Public F1 As FrmMain
+    Public MainForm As FrmMain
 
     Private FindLocation As Integer
     Public Shared Sub Main()
@@ -26,51 +26,51 @@ Public Class FindAndReplace
         Dim searchStart As Integer = 0
         ' After SelectedText is assigned, SelectionStart sits after the inserted text, so the next
         ' search starts past the replacement. Unless Case Sensitive is checked, the search ignores case.
-        While F1.TxtMain.Find(find, searchStart, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1
-            F1.TxtMain.SelectedText = replaceWith
-            searchStart = F1.TxtMain.SelectionStart
+        While MainForm.TxtMain.Find(find, searchStart, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1
+            MainForm.TxtMain.SelectedText = replaceWith
+            searchStart = MainForm.TxtMain.SelectionStart
         End While
     End Sub
     Private Sub findAndReplace(ByVal find As String, ByVal replaceWith As String)
         ' Find selects the match, and assigning SelectedText overwrites that selection.
-        If F1.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1 Then
+        If MainForm.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) <> -1 Then
             If ChkCaseSensitive.Checked Then
-                F1.TxtMain.Find(find, RichTextBoxFinds.MatchCase)
-                F1.TxtMain.SelectedText = replaceWith
+                MainForm.TxtMain.Find(find, RichTextBoxFinds.MatchCase)
+                MainForm.TxtMain.SelectedText = replaceWith
             Else
-                F1.TxtMain.Find(find)
-                F1.TxtMain.SelectedText = replaceWith
+                MainForm.TxtMain.Find(find)
+                MainForm.TxtMain.SelectedText = replaceWith
             End If
         End If
     End Sub
     Private Sub Find(ByVal find As String)
-        If (F1.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) = -1) Then
+        If (MainForm.TxtMain.Find(find, If(ChkCaseSensitive.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) = -1) Then
             MessageBox.Show("Search text could not be found", "Cant Find...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             If ChkCaseSensitive.Checked Then
                 ' Stores the match index plus one, so Find Next resumes one character later. A
                 ' match at 10 gives 11; no further match gives -1 + 1 = 0, restarting from the
                 ' beginning.
-                FindLocation = F1.TxtMain.Find(find, Math.Min(FindLocation, F1.TxtMain.TextLength), RichTextBoxFinds.MatchCase) + 1
-                TextBox3.Text = FindLocation
+                FindLocation = MainForm.TxtMain.Find(find, Math.Min(FindLocation, MainForm.TxtMain.TextLength), RichTextBoxFinds.MatchCase) + 1
+                TxtFindLocation.Text = FindLocation
             Else
-                FindLocation = F1.TxtMain.Find(find, Math.Min(FindLocation, F1.TxtMain.TextLength), RichTextBoxFinds.None) + 1
-                TextBox3.Text = FindLocation
+                FindLocation = MainForm.TxtMain.Find(find, Math.Min(FindLocation, MainForm.TxtMain.TextLength), RichTextBoxFinds.None) + 1
+                TxtFindLocation.Text = FindLocation
             End If
         End If
     End Sub
 
     Private Sub BtnReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReplaceAll.Click
-        If (TextBox1.Text <> "") Then
-            findAndReplaceAll(TextBox1.Text, TextBox2.Text)
+        If (TxtFindWhat.Text <> "") Then
+            findAndReplaceAll(TxtFindWhat.Text, TxtReplaceWith.Text)
         Else
             MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
         End If
     End Sub
 
     Private Sub BtnReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReplace.Click
-        If TextBox1.Text <> "" Then
-            findAndReplace(TextBox1.Text, TextBox2.Text)
+        If TxtFindWhat.Text <> "" Then
+            findAndReplace(TxtFindWhat.Text, TxtReplaceWith.Text)
         Else
             MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
         End If
@@ -82,8 +82,8 @@ Public Class FindAndReplace
 
     Private Sub BtnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFind.Click
         BtnFind.Text = "Find Next"
-        If (TextBox1.Text <> "") Then
-            Find(TextBox1.Text)
+        If (TxtFindWhat.Text <> "") Then
+            Find(TxtFindWhat.Text)
         Else
             MsgBox("You must type something to find.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Search empty")
         End If

@@ -52,7 +52,7 @@ Public Class FrmMain
 
     Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'CtrlF definitions 
-        FindReplaceDialog.F1 = Me
+        FindReplaceDialog.MainForm = Me
         ' Showing the dialog once and then hiding it keeps one instance for the whole session.
         ' Find and Replace only switch its Visible flag.
         FindReplaceDialog.Show()
@@ -432,20 +432,20 @@ Public Class FrmMain
         FindReplaceDialog.Visible = True
     End Sub
     Private Sub MnuFindNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFindNext.Click
-        If FindReplaceDialog.TextBox1.Text <> "" Then
+        If FindReplaceDialog.TxtFindWhat.Text <> "" Then
             If FindReplaceDialog.ChkCaseSensitive.Checked = False Then
                 'non case sensitive
                 'Beleive there is a bug in .net richtext find as found this work around
-                FindLocation = Math.Min(CInt(FindReplaceDialog.TextBox3.Text), TxtMain.TextLength)
+                FindLocation = Math.Min(CInt(FindReplaceDialog.TxtFindLocation.Text), TxtMain.TextLength)
                 ' Find returns -1 when nothing matches, so the stored start becomes 0 and the next
                 ' F3 searches again from the top. A match at 10 stores "11", so the next search
                 ' starts one character past that match.
-                FindReplaceDialog.TextBox3.Text = (CStr(TxtMain.Find(FindReplaceDialog.TextBox1.Text, FindLocation, RichTextBoxFinds.None) + 1))
+                FindReplaceDialog.TxtFindLocation.Text = (CStr(TxtMain.Find(FindReplaceDialog.TxtFindWhat.Text, FindLocation, RichTextBoxFinds.None) + 1))
             Else
                 ' case sensitive
                 'Beleive there is a bug in .net richtext find as found this work around
-                FindLocation = Math.Min(CInt(FindReplaceDialog.TextBox3.Text), TxtMain.TextLength)
-                FindReplaceDialog.TextBox3.Text = (CStr(TxtMain.Find(FindReplaceDialog.TextBox1.Text, FindLocation, RichTextBoxFinds.MatchCase) + 1))
+                FindLocation = Math.Min(CInt(FindReplaceDialog.TxtFindLocation.Text), TxtMain.TextLength)
+                FindReplaceDialog.TxtFindLocation.Text = (CStr(TxtMain.Find(FindReplaceDialog.TxtFindWhat.Text, FindLocation, RichTextBoxFinds.MatchCase) + 1))
             End If
         Else
             FindReplaceDialog.Visible = True

@@ -10,7 +10,7 @@ Public Class FrmAbout
 
     End Sub
 
-    Public F1 As FrmMain
+    Public MainForm As FrmMain
     Private Sub LinkEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkEmail.LinkClicked
         ' The mailto link opens the user's default mail program.
         Process.Start("Mailto:author@notes.example")

@@ -7,7 +7,7 @@ Public Class FindTests
         Main = ShowMain()
         Main.TxtMain.Text = Text
         Main.MnuFind.PerformClick()
-        Dialog = Application.OpenForms.OfType(Of FindAndReplace)().Single(Function(d) d.F1 Is Main)
+        Dialog = Application.OpenForms.OfType(Of FindAndReplace)().Single(Function(d) d.MainForm Is Main)
         Assert.True(Dialog.Visible)
     End Sub
 
@@ -18,7 +18,7 @@ Public Class FindTests
     <Fact>
     Public Sub FindSelectsEachMatchInTurnAndCaseSensitivePassesOverOtherCases()
         Open("cat Cat cat")
-        Dialog.TextBox1.Text = "cat"
+        Dialog.TxtFindWhat.Text = "cat"
         Dialog.BtnFind.PerformClick()
         Assert.Equal("Find Next", Dialog.BtnFind.Text)
         Assert.Equal("0:cat", Selected())
@@ -36,7 +36,7 @@ Public Class FindTests
         Assert.Equal("8:cat", Selected())
 
         ' A word that stands only in another case is not found.
-        Dialog.TextBox1.Text = "CAT"
+        Dialog.TxtFindWhat.Text = "CAT"
         Assert.Equal("Cant Find...;", Answer(AddressOf Dialog.BtnFind.PerformClick, "Cant Find...|OK"))
         Dialog.BtnClose.PerformClick()
         Assert.False(Dialog.Visible)
@@ -46,25 +46,25 @@ Public Class FindTests
     <Fact>
     Public Sub ReplaceChangesTheFirstMatchAndReplaceAllEveryMatch()
         Open("one two One two ONE")
-        Dialog.TextBox1.Text = "two"
-        Dialog.TextBox2.Text = "2"
+        Dialog.TxtFindWhat.Text = "two"
+        Dialog.TxtReplaceWith.Text = "2"
         Dialog.BtnReplace.PerformClick()
         Assert.Equal("one 2 One two ONE", Main.TxtMain.Text)
 
         ' With Case Sensitive checked, both pass over a match in another case.
         Dialog.ChkCaseSensitive.Checked = True
-        Dialog.TextBox1.Text = "TWO"
+        Dialog.TxtFindWhat.Text = "TWO"
         Dialog.BtnReplace.PerformClick()
         Assert.Equal("one 2 One two ONE", Main.TxtMain.Text)
-        Dialog.TextBox1.Text = "One"
-        Dialog.TextBox2.Text = "1"
+        Dialog.TxtFindWhat.Text = "One"
+        Dialog.TxtReplaceWith.Text = "1"
         Dialog.BtnReplaceAll.PerformClick()
         Assert.Equal("one 2 1 two ONE", Main.TxtMain.Text)
         Dialog.ChkCaseSensitive.Checked = False
 
         ' The replacement holds the searched text, so Replace All must go on after it to end.
-        Dialog.TextBox1.Text = "one"
-        Dialog.TextBox2.Text = "one!"
+        Dialog.TxtFindWhat.Text = "one"
+        Dialog.TxtReplaceWith.Text = "one!"
         Dialog.BtnReplaceAll.PerformClick()
         Assert.Equal("one! 2 1 two one!", Main.TxtMain.Text)
         CloseMain(Main)
@@ -77,7 +77,7 @@ Public Class FindTests
         Assert.True(Dialog.Visible)
         Dialog.BtnClose.PerformClick()
 
-        Dialog.TextBox1.Text = "cat"
+        Dialog.TxtFindWhat.Text = "cat"
         Main.MnuFindNext.PerformClick()
         Assert.Equal("0:cat", Selected())
         Main.MnuFindNext.PerformClick()
